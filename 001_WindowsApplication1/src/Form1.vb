@@ -8,7 +8,7 @@ Public Class Form1
         ' Hide before any work, so the form never shows while the download runs.
         Me.Visible = False
         Call Read_News()
-        Call Application.Exit()
+        Call Environment.Exit(0)
     End Sub
 
     Private Sub Read_News()

@@ -146,9 +146,9 @@ Public Class Form2
 
         Timer1.Enabled = False
 
-        PicHfast.Image = System.Drawing.Image.FromFile(".\files\00000A.DLL")
-        PictureBox1.Image = System.Drawing.Image.FromFile(".\files\00000B.DLL")
-        PictureBox2.Image = System.Drawing.Image.FromFile(".\files\00000C.DLL")
+        PicHfast.Image = System.Drawing.Image.FromFile("./files/00000A.DLL")
+        PictureBox1.Image = System.Drawing.Image.FromFile("./files/00000B.DLL")
+        PictureBox2.Image = System.Drawing.Image.FromFile("./files/00000C.DLL")
         Label1.Visible = False
         Label2.Visible = False
 
@@ -347,7 +347,7 @@ FIRST_RES:
                 PictureBox1.Top = RichTextBox1.Height / 2 - PictureBox1.Height / 2 - _
                 SystemInformation.CaptionHeight
                 PictureBox1.Image.Dispose()
-                PictureBox1.Image = System.Drawing.Image.FromFile(".\files\00000B.DLL")
+                PictureBox1.Image = System.Drawing.Image.FromFile("./files/00000B.DLL")
                 PictureBox1.Visible = True
                 PicTrue.Top = PictureBox1.Top + PictureBox1.Height
                 PicTrue.Left = RichTextBox1.Width
@@ -411,7 +411,7 @@ FIRST_RES:
                     PictureBox2.Top = RichTextBox1.Height / 2 - PictureBox2.Height / 2 - _
                     SystemInformation.CaptionHeight
                     PictureBox2.Image.Dispose()
-                    PictureBox2.Image = System.Drawing.Image.FromFile(".\files\00000C.DLL")
+                    PictureBox2.Image = System.Drawing.Image.FromFile("./files/00000C.DLL")
                     PictureBox2.Visible = True
                     PicFalse.Top = PictureBox2.Top + PictureBox2.Height
                 Else
@@ -600,7 +600,7 @@ FIRST_RES:
             End If
         End If
         Dim FILE_NAME As String
-        FILE_NAME = File_Name(FILE_NAME_NO)
+        FILE_NAME = Module1.File_Name(FILE_NAME_NO)
         Dim LINE_NO As Long
         LINE_NO = Line_count(FILE_NAME_NO)
         FILE_NO = FreeFile()
@@ -1123,8 +1123,8 @@ KITA_CLEAR:
         If PN < 0 Then PN = 0
         Dim STR_PN As String
         STR_PN = Microsoft.VisualBasic.Right("0000" & Trim(Str(PN)), 2)
-        picNUM1.Image = System.Drawing.Image.FromFile(".\files\" & Microsoft.VisualBasic.Left(STR_PN, 1) & ".xls")
-        picNUM2.Image = System.Drawing.Image.FromFile(".\files\" & Microsoft.VisualBasic.Right(STR_PN, 1) & ".xls")
+        picNUM1.Image = System.Drawing.Image.FromFile("./files/" & Microsoft.VisualBasic.Left(STR_PN, 1) & ".xls")
+        picNUM2.Image = System.Drawing.Image.FromFile("./files/" & Microsoft.VisualBasic.Right(STR_PN, 1) & ".xls")
     End Sub
     '#########################################
     '###テキスト書き込み座標の一括処理       ###
@@ -1742,7 +1742,7 @@ LOG_END:
             End Select
             PicHfast.Top = picHRT1.Top
             PicHfast.Image.Dispose()
-            PicHfast.Image = System.Drawing.Image.FromFile(".\files\00000A.DLL")
+            PicHfast.Image = System.Drawing.Image.FromFile("./files/00000A.DLL")
             PicHfast.Visible = True
             Label1.Text += Chr(13) & Chr(10) & "LIFE UP !!"
         End If
@@ -1769,7 +1769,7 @@ LOG_END:
         End Select
         PicHfast.Top = picHRT1.Top
         PicHfast.Image.Dispose()
-        PicHfast.Image = System.Drawing.Image.FromFile(".\files\00000A.DLL")
+        PicHfast.Image = System.Drawing.Image.FromFile("./files/00000A.DLL")
         PicHfast.Visible = True
         Label1.Text += Chr(13) & Chr(10) & "LIFE DOWN !!"
         Label2.Text = Label1.Text
