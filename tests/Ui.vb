@@ -118,6 +118,15 @@ Module Ui
         F.LabDM.Text = If(F.LabDM.Text = "ツヨシ", "羽柴健", "ツヨシ")
     End Sub
 
+    ' Makes the thread window post until Done.
+    Sub PostUntil(ByVal F As Form2, ByVal Done As Func(Of Boolean))
+        WaitFor(Function()
+                    If Done() Then Return True
+                    Post(F)
+                    Return False
+                End Function)
+    End Sub
+
     ' Answers each question as Choose picks, from Form3's buttons.
     Sub AnswerQuestions(ByVal Choose As Func(Of Form3, Button))
         Whenever(Function()
@@ -135,3 +144,30 @@ Module Ui
         Return CType(Captioned(Q, TAK(1)), Button)
     End Function
 End Module
+
+' Runs a shared Sub of the tests in an application domain of its own. No entry assembly is set
+' there, so the game's Application.ProductVersion reads the game's version, as when the game runs,
+' and not the test host's.
+Public Class GameDomain
+    Inherits MarshalByRefObject
+
+    Public Function Failure(ByVal TestClass As String, ByVal Test As String) As String
+        Try
+            Type.GetType(TestClass).GetMethod(Test).Invoke(Nothing, Nothing)
+            Return Nothing
+        Catch ex As Reflection.TargetInvocationException
+            Return ex.InnerException.ToString()
+        End Try
+    End Function
+
+    Public Shared Sub Run(ByVal Test As Action)
+        Dim Domain As AppDomain = AppDomain.CreateDomain("game", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        Try
+            Dim Runner As GameDomain = CType(Domain.CreateInstanceAndUnwrap(GetType(GameDomain).Assembly.FullName, GetType(GameDomain).FullName), GameDomain)
+            Dim Failure As String = Runner.Failure(Test.Method.DeclaringType.AssemblyQualifiedName, Test.Method.Name)
+            If Failure IsNot Nothing Then Throw New Xunit.Sdk.XunitException(Failure)
+        Finally
+            AppDomain.Unload(Domain)
+        End Try
+    End Sub
+End Class
