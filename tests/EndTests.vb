@@ -5,13 +5,10 @@ Public Class EndTests
         Dim Text As String = Nothing
         Dim Ended As String = Nothing
         OnOwnThread(Sub()
-                        Whenever(Function()
-                                     Dim Ending As Form4 = CType(Dialog("スレッド終了"), Form4)
-                                     If Ending Is Nothing Then Return False
-                                     Full = Ending.PictureBox2.Visible And Not Ending.PictureBox1.Visible
-                                     Ending.Button2.PerformClick()
-                                     Return True
-                                 End Function)
+                        WhenOpen(Of Form4)("スレッド終了", Sub(Ending)
+                                                             Full = Ending.PictureBox2.Visible And Not Ending.PictureBox1.Visible
+                                                             Ending.Button2.PerformClick()
+                                                         End Sub)
                         Play("Button2", Sub(F)
                                             Res_No = 999
                                             PostUntil(F, Function() Res_No > 1000)
@@ -91,13 +88,10 @@ Public Class EndTests
     Public Shared Sub VersionMenu()
         Dim Version As String = Nothing
         OnOwnThread(Sub()
-                        Whenever(Function()
-                                     Dim About As Form6 = CType(Dialog("バージョン情報"), Form6)
-                                     If About Is Nothing Then Return False
-                                     Version = About.Label3.Text
-                                     About.Close()
-                                     Return True
-                                 End Function)
+                        WhenOpen(Of Form6)("バージョン情報", Sub(About)
+                                                              Version = About.Label3.Text
+                                                              About.Close()
+                                                          End Sub)
                         Play("Button2", Sub(F) F.MenuItem8.PerformClick())
                     End Sub)
         Assert.Equal("Version.1.0.0.0", Version)

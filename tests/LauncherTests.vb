@@ -62,13 +62,10 @@ Public Class LauncherTests
         OnOwnThread(Sub()
                         Dim Launcher As New Form1
                         Launcher.Show()
-                        Whenever(Function()
-                                     Dim Message As Form = Dialog(Nothing)
-                                     If Message Is Nothing Then Return False
-                                     Shown = True
-                                     CType(Captioned(Message, "OK"), Button).PerformClick()
-                                     Return True
-                                 End Function)
+                        WhenOpen(Of Form)(Nothing, Sub(Message)
+                                                       Shown = True
+                                                       CType(Captioned(Message, "OK"), Button).PerformClick()
+                                                   End Sub)
                         Answer("隠しモード", "本物？LP78dVVc", "thl3141thl3141", "500", "1")
                         For Each Round As Integer In {1, 2}
                             For I As Integer = 1 To 10

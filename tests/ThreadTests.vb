@@ -106,13 +106,10 @@ Public Class ThreadTests
         Dim MenusBack As Boolean
         OnOwnThread(Sub()
                         Click(Nothing, "Yes")
-                        Whenever(Function()
-                                     Dim Ending As Form4 = CType(Dialog("スレッド終了"), Form4)
-                                     If Ending Is Nothing Then Return False
-                                     Stopped = Ending.PictureBox1.Visible And Not Ending.PictureBox2.Visible
-                                     Ending.Button2.PerformClick()
-                                     Return True
-                                 End Function)
+                        WhenOpen(Of Form4)("スレッド終了", Sub(Ending)
+                                                             Stopped = Ending.PictureBox1.Visible And Not Ending.PictureBox2.Visible
+                                                             Ending.Button2.PerformClick()
+                                                         End Sub)
                         Play("Button2", Sub(F)
                                             Press(F, Keys.Escape)
                                             Text(0) = F.RichTextBox1.Text
@@ -134,15 +131,10 @@ Public Class ThreadTests
         Dim Back As String = Nothing
         Dim Shown As String = Nothing
         OnOwnThread(Sub()
-                        Whenever(Function()
-                                     Dim Dialog As Form = Ui.Dialog("Save As")
-                                     If Dialog Is Nothing Then Return False
-                                     For Each Name As Control In Dialog.Controls
-                                         If TypeOf Name Is ComboBox AndAlso Name.Text = M_Form.Text Then Name.Text = Saved
-                                     Next
-                                     CType(Captioned(Dialog, "Save"), Button).PerformClick()
-                                     Return True
-                                 End Function)
+                        WhenOpen(Of Form)("Save As", Sub(Dialog)
+                                                         Captioned(Dialog, M_Form.Text).Text = Saved
+                                                         CType(Captioned(Dialog, "Save"), Button).PerformClick()
+                                                     End Sub)
                         Play("Button2", Sub(F)
                                             F.MenuItem6.PerformClick()
                                             Toggled = F.Text & F.RichTextBox2.Visible & F.RichTextBox1.Visible

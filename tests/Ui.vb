@@ -77,6 +77,15 @@ Module Ui
                  End Function)
     End Sub
 
+    ' Hands the window titled Title to Act once it opens.
+    Sub WhenOpen(Of T As Form)(ByVal Title As String, ByVal Act As Action(Of T))
+        Whenever(Function()
+                     Dim F As Form = Dialog(Title)
+                     If F IsNot Nothing Then Act(CType(F, T))
+                     Return F IsNot Nothing
+                 End Function)
+    End Sub
+
     ' Clicks the button captioned Caption on each window titled Title that opens.
     Sub Click(ByVal Title As String, ByVal Caption As String)
         Whenever(Function()

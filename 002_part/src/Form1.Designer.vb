@@ -70,7 +70,7 @@ Partial Class Form1
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(528, 44)
         Me.Label1.TabIndex = 0
-        Me.Label1.Text = "情報処理技術者試験は俺に聞け"
+        Me.Label1.Text = "情報処理試験 問題スレッド"
         Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Label3
@@ -258,7 +258,7 @@ Partial Class Form1
         Me.MaximizeBox = False
         Me.Name = "Form1"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "情報処理技術者試験は俺に聞け"
+        Me.Text = "情報処理試験 問題スレッド"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

@@ -58,7 +58,7 @@ Partial Class Form6
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(320, 24)
         Me.Label1.TabIndex = 0
-        Me.Label1.Text = "情報処理技術者試験は俺に聞け"
+        Me.Label1.Text = "情報処理試験 問題スレッド"
         '
         'Label2
         '
