@@ -85,8 +85,10 @@ Public Class NewsTests
         Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & Board)
         Try
             OnOwnThread(Sub()
+                            AnswerQuestions(AddressOf RightButton)
                             Play("Button2", Sub(F)
                                                 WaitFor(Function() New IO.FileInfo("files/20031219.jpg").Length > 10000)
+                                                ' A pending wrong-answer reply keeps new questions away.
                                                 PostUntil(F, Function()
                                                                  FLG_TRUE = 2
                                                                  Return F.RichTextBox1.Text.Contains("番組の途中ですが名無しです")
