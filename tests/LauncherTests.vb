@@ -74,7 +74,7 @@ Public Class LauncherTests
                         Next
                         AnswerQuestions(AddressOf RightButton)
                         Play("Button2", Sub(F)
-                                            WaitFor(Function() Res_No >= 505)
+                                            PostUntil(F, Function() Res_No >= 530 OrElse System.Text.RegularExpressions.Regex.IsMatch(F.RichTextBox1.Text, "晩飯|会議室|誤爆"))
                                             Text = F.RichTextBox1.Text
                                         End Sub, Launcher)
                     End Sub)

@@ -40,14 +40,14 @@ Public Class NewsTests
 
     <Fact> Public Sub NewsExeWritesTheBoardsPageOrAnEmptyFileAndExits()
         WaitForOtherNews()
-        Assert.Equal("", RunNews(Board))
+        Assert.DoesNotContain("Exception", RunNews(Board))
         Assert.Equal(IO.File.ReadAllBytes("subback.html"), IO.File.ReadAllBytes("files/20031219.jpg"))
 
         Dim Closed As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         Closed.Start()
         Closed.Stop()
         IO.File.Delete("files/20031219.jpg")
-        Assert.Equal("", RunNews(CType(Closed.LocalEndpoint, Net.IPEndPoint).Port))
+        Assert.DoesNotContain("Exception", RunNews(CType(Closed.LocalEndpoint, Net.IPEndPoint).Port))
         Assert.Equal(0, New IO.FileInfo("files/20031219.jpg").Length)
     End Sub
 

@@ -165,6 +165,8 @@ Module Module1
         End If
     End Sub
 
+    ' The return string, Nothing here, goes as LPStr: Mono's marshalling of a Declare's ByVal
+    ' String throws on Nothing instead of passing a null pointer.
     Public Declare Function mciSendString Lib "winmm.dll" Alias "mciSendStringA" (ByVal lpstrCommand As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpstrReturnString As String, ByVal uReturnLength As Integer, ByVal hwndCallback As Long) As Integer
 
     Public Declare Function InternetGetConnectedState Lib "wininet.dll" (ByRef dwflags As Integer, ByVal dwReserved As Integer) As Integer
