@@ -74,11 +74,8 @@ Public Class EndTests
         Assert.Equal(KOTEHAN & " 250", Shown)
         Assert.False(RankingLeft)
         Assert.Equal("http://www.ranking.example/cgi-bin/jsbbs.cgi?" & Uri.EscapeDataString(KOTEHAN) & "&250&99&NO&男性&" & Uri.EscapeDataString("また来る") & "&1.0.0.0", IO.File.ReadAllText("browser.log").Trim())
-        Dim Buffer As String = Space(256)
-        GetPrivateProfileString("ENTRY", "KEN", "", Buffer, 256, ".\files\INF.CAB")
-        Assert.Equal("0", Buffer.TrimEnd(" "c, Chr(0)))
-        GetPrivateProfileString("ENTRY", "SEX", "", Buffer, 256, ".\files\INF.CAB")
-        Assert.Equal("2", Buffer.TrimEnd(" "c, Chr(0)))
+        Assert.Equal("0", Setting("ENTRY", "KEN"))
+        Assert.Equal("2", Setting("ENTRY", "SEX"))
     End Sub
 
     <Fact> Public Sub VersionMenuShowsTheBuiltVersion()

@@ -1,11 +1,5 @@
 ' The launcher, Form1: its saved settings, its category buttons and its hidden mode.
 Public Class LauncherTests
-    Private Shared Function Setting(ByVal Section As String, ByVal Key As String) As String
-        Dim Buffer As String = Space(256)
-        GetPrivateProfileString(Section, Key, "", Buffer, 256, INI_FILE)
-        Return Buffer.TrimEnd(" "c, Chr(0))
-    End Function
-
     <Fact> Public Sub StartShowsTheSavedNameAndSoundAndStartsNews()
         IO.File.Delete("files/INF.CAB")
         IO.File.Delete("files/20031219.jpg")

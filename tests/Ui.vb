@@ -52,6 +52,13 @@ Module Ui
         Return Nothing
     End Function
 
+    ' The value the game saved under Section and Key in files/INF.CAB, read through its own API.
+    Function Setting(ByVal Section As String, ByVal Key As String) As String
+        Dim Buffer As String = Space(256)
+        GetPrivateProfileString(Section, Key, "", Buffer, 256, ".\files\INF.CAB")
+        Return Buffer.TrimEnd(" "c, Chr(0))
+    End Function
+
     ' The control of Owner captioned Caption.
     Function Captioned(ByVal Owner As Control, ByVal Caption As String) As Control
         For Each C As Control In Owner.Controls
