@@ -1,14 +1,19 @@
 ' The question window, Form3, as the thread window opens it: right, wrong, giving up, time-out.
 Public Class QuestionTests
     ' Plays a thread of Button2's category, answering the first question with the button Choose
-    ' picks (none: no answer), until that answer is posted; returns both threads' text.
+    ' picks (none: no answer), until that answer is posted; returns both threads' text. With Watch,
+    ' the posts come from Timer1 alone, as in the game.
     Private Shared Function AnswerOnce(ByVal Choose As Func(Of Form3, Button), Optional ByVal Watch As Func(Of Form2, Boolean) = Nothing) As String()
         Dim Text(1) As String
         OnOwnThread(Sub()
                         AnswerQuestions(Choose)
                         Play("Button2", Sub(F)
-                                            If Watch IsNot Nothing Then Whenever(Function() Watch(F))
-                                            PostUntil(F, Function() ATARI + intFalse_R > 0)
+                                            If Watch Is Nothing Then
+                                                PostUntil(F, Function() ATARI + intFalse_R > 0)
+                                            Else
+                                                Whenever(Function() Watch(F))
+                                                WaitFor(Function() ATARI + intFalse_R > 0)
+                                            End If
                                             Text(0) = F.RichTextBox1.Text
                                             Text(1) = F.RichTextBox2.Text
                                         End Sub)
@@ -57,7 +62,9 @@ Public Class QuestionTests
 
     <Fact> Public Sub RunningOutOfTimeIsAWrongAnswerWithItsOwnBanner()
         Dim TimeUpShown As Boolean
-        Dim Text() As String = AnswerOnce(Function(Q) Nothing,
+        ' Gives up if the time-out has not come by then, so that the test fails instead of waiting forever.
+        Dim GiveUp As Date = Now.AddSeconds(90)
+        Dim Text() As String = AnswerOnce(Function(Q) If(Now > GiveUp, Q.Button5, Nothing),
                                           Function(F)
                                               SEIGEN = 2
                                               TimeUpShown = TimeUpShown Or F.Controls.Find("PictureBox3", True)(0).Visible

@@ -913,12 +913,15 @@ Q_START:
             GoTo NO_TICK
         End If
         ' Each tick must change the text, or TextChanged will not fire. Neither alternate equals
-        ' the value that starts KITA_LOOP.
-        If LabDM.Text = "ツヨシ" Then
-            LabDM.Text = "羽柴健"
-        Else
-            LabDM.Text = "ツヨシ"
-        End If
+        ' the value that starts KITA_LOOP. The change runs after this tick returns: the post may
+        ' wait in Q_Loop for later ticks, and Mono raises no Tick while a Tick handler runs.
+        BeginInvoke(New MethodInvoker(Sub()
+                                          If LabDM.Text = "ツヨシ" Then
+                                              LabDM.Text = "羽柴健"
+                                          Else
+                                              LabDM.Text = "ツヨシ"
+                                          End If
+                                      End Sub))
 NO_TICK:
         TICK_JO = 2
     End Sub
