@@ -62,7 +62,8 @@ Public Class QuestionTests
 
     <Fact> Public Sub RunningOutOfTimeIsAWrongAnswerWithItsOwnBanner()
         Dim TimeUpShown As Boolean
-        ' Gives up if the time-out has not come by then, so that the test fails instead of waiting forever.
+        ' Gives up if the time-out has not come by then, so that the test fails instead of waiting
+        ' forever.
         Dim GiveUp As Date = Now.AddSeconds(90)
         Dim Text() As String = AnswerOnce(Function(Q) If(Now > GiveUp, Q.Button5, Nothing),
                                           Function(F)
