@@ -30,7 +30,7 @@ Public Class Form1
 
         'まだ存在しなかったらファイル作る
         If System.IO.File.Exists(DL_PATH & "20031219.jpg") = False Then
-            Call System.IO.File.Create(DL_PATH & "20031219.jpg")
+            Call System.IO.File.Create(DL_PATH & "20031219.jpg").Close()
         End If
     End Sub
 
