@@ -6,7 +6,7 @@ Public Class LauncherTests
         OnOwnThread(Sub()
                         Dim First As New Form1
                         First.Show()
-                        Assert.Equal("哀れな上級者", First.TextBox1.Text.Trim())
+                        Assert.Equal("哀れな上級者", First.TextBox1.Text)
                         Assert.True(First.CheckBox1.Checked)
                         WaitFor(Function() IO.File.Exists("files/20031219.jpg"))
 
@@ -14,7 +14,7 @@ Public Class LauncherTests
                         WritePrivateProfileString("SOUND", "ON", "0", INI_FILE)
                         Dim Again As New Form1
                         Again.Show()
-                        Assert.Equal("常連", Again.TextBox1.Text.Trim())
+                        Assert.Equal("常連", Again.TextBox1.Text)
                         Assert.False(Again.CheckBox1.Checked)
                     End Sub)
     End Sub

@@ -69,7 +69,7 @@ Public Class Form1
 
         '前回最後に使ったハンドル名を取得する
         RET1 = GetPrivateProfileString("KOTEHAN", "NAME", "哀れな上級者", BUF, 256, INI_FILE)
-        TextBox1.Text = BUF.ToString()
+        TextBox1.Text = Trim(Split(BUF, Chr(0))(0))
 
         '3D Look化処理ここから
         Label3.Text = Label1.Text
@@ -183,10 +183,12 @@ Public Class Form1
 
             If BUF = "thl3141thl3141" Then
                 ' The prompt asks for the start number minus one. Non-numeric input gives 0
-                ' through Val. Values above 32767 raise an overflow in CShort.
+                ' through Val. A value that does not fit in Short leaves the setting as it was.
+                On Error Resume Next
                 STA_NO = CShort(Val(InputBox("開始番号から-1した数字を入れてね！", "隠しモード")))
                 ' A misclick happens with chance 1/n. The default 500 means 0.2%.
                 GBK_RATE = CShort(Val(InputBox("誤爆確率１／ｎのｎの値を入れてね！（通常は500）", "隠しモード")))
+                On Error GoTo 0
             End If
             Me.Visible = True
             KKS = 0

@@ -1353,8 +1353,8 @@ KITA_CLEAR:
     End Function
 
     ''' <summary>
-    ''' Replaces the first "$%&amp;" with the leading digit of the next post number plus "00".
-    ''' Example: Res_No 199 or 200 gives "200". Text without "$%&amp;" is returned unchanged.
+    ''' Replaces the first "$%&amp;" with the next post number rounded down to a hundred.
+    ''' Example: Res_No 199 or 200 gives "200", Res_No 999 gives "1000". Text without "$%&amp;" is returned unchanged.
     ''' </summary>
     Private Function Kiriban_RTN(ByVal RES_STR As String) As String
         Dim GN_C As Integer
@@ -1364,7 +1364,7 @@ KITA_CLEAR:
             If Microsoft.VisualBasic.Mid(RES_STR, GN_C, 3) = "$%&" Then
                 STR_LEFT = Microsoft.VisualBasic.Left(RES_STR, GN_C - 1)
                 STR_RIGHT = Microsoft.VisualBasic.Right(RES_STR, Len(RES_STR) - (GN_C + 2))
-                STR_TMP = Microsoft.VisualBasic.Trim(Microsoft.VisualBasic.Left(Microsoft.VisualBasic.Trim(Str(Res_No + 1)), 1)) + "00"
+                STR_TMP = Microsoft.VisualBasic.Trim(Str(((Res_No + 1) \ 100) * 100))
                 RTN_STR = STR_LEFT & Microsoft.VisualBasic.Trim(STR_TMP) + STR_RIGHT
                 Exit For
             End If
@@ -1911,9 +1911,9 @@ LOG_END:
     End Sub
     Private Sub ALL_KUBUN_SELECT()
         Dim W_KUBUN As Short
-        ' Draws 1 to 5. The lines are recounted because Main_RTN picks a start line from
+        ' Draws 0 to 10, one of the eleven categories. The lines are recounted because Main_RTN picks a start line from
         ' Line_count(3).
-        W_KUBUN = Int(Rnd() * 5 + 1)
+        W_KUBUN = Int(Rnd() * 11)
         Select Case W_KUBUN
             Case 0
                 File_Name(3) = ".\files\000018.mp3"

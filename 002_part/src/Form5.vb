@@ -59,7 +59,7 @@ Private Sub Button1_Click(ByVal eventSender As System.Object, ByVal eventArgs As
     ' 315,360,000,000,000, which fits in Long.
     OneYear = 365 * 24 * 60 * 60 '1年分の秒数
     OneYear = OneYear * 10000000 '100ナノ秒単位を1年分
-    TheTime = Now '現在時刻取得
+    TheTime = Now.ToUniversalTime() '現在時刻取得
     NewDate = New Date(TheTime.Ticks + OneYear) '1年後の日付
 	
 	'"M"だけ取り出して変換し月を求める
