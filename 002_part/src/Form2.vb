@@ -1354,7 +1354,8 @@ KITA_CLEAR:
 
     ''' <summary>
     ''' Replaces the first "$%&amp;" with the next post number rounded down to a hundred.
-    ''' Example: Res_No 199 or 200 gives "200", Res_No 999 gives "1000". Text without "$%&amp;" is returned unchanged.
+    ''' Example: Res_No 199 or 200 gives "200", Res_No 999 gives "1000". Text without "$%&amp;" is
+    ''' returned unchanged.
     ''' </summary>
     Private Function Kiriban_RTN(ByVal RES_STR As String) As String
         Dim GN_C As Integer
@@ -1911,8 +1912,8 @@ LOG_END:
     End Sub
     Private Sub ALL_KUBUN_SELECT()
         Dim W_KUBUN As Short
-        ' Draws 0 to 10, one of the eleven categories. The lines are recounted because Main_RTN picks a start line from
-        ' Line_count(3).
+        ' Draws 0 to 10, one of the eleven categories. The lines are recounted because Main_RTN
+        ' picks a start line from Line_count(3).
         W_KUBUN = Int(Rnd() * 11)
         Select Case W_KUBUN
             Case 0
