@@ -12,7 +12,7 @@ Public Class DataTests
     <InlineData("Button9", "000020")>
     <InlineData("Button10", "000021")>
     <InlineData("Button11", "000022")>
-    <InlineData("Button12", "000015 000002 000013 000014 000017")>
+    <InlineData("Button12", "000018 000015 000002 000013 000014 000017 000016 000019 000020 000021 000022")>
     Public Sub EveryCategoryButtonOpensAThreadAskingItsQuestions(ByVal Category As String, ByVal Files As String)
         Dim Asked As String = Nothing
         OnOwnThread(Sub()
