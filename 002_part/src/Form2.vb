@@ -820,9 +820,8 @@ RES_WRITE:
                 ' GST is True when the id is already in the GS log. It is never True in
                 ' all-category mode.
                 GST = Gaisyutu(OutPut_No)
-                ' WindowState 1 is Minimized. When minimized, the taskbar button flashes 5 times
-                ' (FLASHW_TRAY) to signal the question.
-                If Me.WindowState <> 1 Then
+                ' When minimized, the taskbar button flashes 5 times to signal the question.
+                If Me.WindowState <> FormWindowState.Minimized Then
                     flgV = 1
                 Else
                     flgV = 0
@@ -830,15 +829,15 @@ RES_WRITE:
                     Dim FI As FLASHWINFO
                     FI.cbSize = System.Runtime.InteropServices.Marshal.SizeOf(FI)
                     FI.hWnd = Me.Handle()
-                    FI.dwFlags = 2
+                    FI.dwFlags = FLASHW_TRAY
                     FI.uCount = 5
                     FI.dwTimeout = 0
                     FlashWindowEx(FI)
                 End If
                 NL = Me.Left
                 NT = Me.Top
-                ' WindowState 2 is Maximized; in that case the question form is kept normal.
-                If Me.WindowState <> 2 Then
+                ' A maximized window's question form is kept normal.
+                If Me.WindowState <> FormWindowState.Maximized Then
                     ACFM.WindowState = Me.WindowState
                 Else
                     ACFM.WindowState = FormWindowState.Normal
@@ -1564,24 +1563,24 @@ LOG_END:
     End Function
 
     ''' <summary>
-    ''' Keeps the question form over the thread panel, 5 px in, and stops the taskbar flash (flags
-    ''' 0). When the window is minimized, the question form is minimized too.
+    ''' Keeps the question form over the thread panel, 5 px in, and stops the taskbar flash. When
+    ''' the window is minimized, the question form is minimized too.
     ''' </summary>
     Private Sub Form2_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.LocationChanged
         If ACFM.Visible = False Then Exit Sub
         NL = Me.Left
         NT = Me.Top
         Dim FI As FLASHWINFO
-        If Me.WindowState <> 1 Then
+        If Me.WindowState <> FormWindowState.Minimized Then
             ACFM.Left = RTX
             ACFM.Top = RTY + SystemInformation.MenuHeight
             FI.cbSize = System.Runtime.InteropServices.Marshal.SizeOf(FI)
             FI.hWnd = Me.Handle()
-            FI.dwFlags = False
-            FI.uCount = False
-            FI.dwTimeout = False
+            FI.dwFlags = FLASHW_STOP
+            FI.uCount = 0
+            FI.dwTimeout = 0
             FlashWindowEx(FI)
-            ACFM.WindowState = 0
+            ACFM.WindowState = FormWindowState.Normal
             ACFM.Width = RTW
             ACFM.Height = 400
             ACFM.Left = RTX + NL + 5
@@ -1590,7 +1589,7 @@ LOG_END:
             ACFM.TopMost = True
         Else
             ACFM.TopMost = False
-            ACFM.WindowState = 1
+            ACFM.WindowState = FormWindowState.Minimized
         End If
     End Sub
 
