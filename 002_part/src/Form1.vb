@@ -41,13 +41,6 @@ Public Class Form1
             Application.Exit()
         End If
 
-        'ディレクトリ名の末尾に"\"を付加
-        Dim DIR_NAME As String
-        DIR_NAME = CurDir()
-        If Microsoft.VisualBasic.Right(DIR_NAME, 1) <> "\" Then
-            DIR_NAME = DIR_NAME & "\"
-        End If
-
         ' This is a relative path, resolved against the current directory like the news.exe path.
         INI_FILE = ".\files\INF.CAB"
 
@@ -78,14 +71,14 @@ Public Class Form1
         Label3.Height = Label1.Height
         ' Label3 is a child of Label1, so -2 is relative to Label1. The copy sits offset by two
         ' pixels over the original to give the raised look.
-        Label3.Top = CShort(-2)
-        Label3.Left = CShort(-2)
+        Label3.Top = -2
+        Label3.Left = -2
         '3D Look化処理ここまで
 
         'サウンドの設定チェック
         RET1 = GetPrivateProfileString("SOUND", "ON", "1", BUF, 256, INI_FILE)
         ' A missing key reads as "1", so sound starts on. Any value other than 1 turns it off.
-        If Val(BUF.ToString()) = 1 Then
+        If Val(BUF) = 1 Then
             CheckBox1.Checked = True
         Else
             CheckBox1.Checked = False
@@ -99,13 +92,12 @@ Public Class Form1
         Dim I As Integer
         Dim AA As Integer
         Dim RUN_TIME As Integer
-        Dim BUF As String
 
         TPART = 1
 
         ' Takes the last two characters of the current time string, the seconds in the usual
         ' format. At 12:34:56 this gives 56, so the loop below runs 57 times.
-        INT_TIME = CInt(Val(Microsoft.VisualBasic.Right(Now.ToString, 2)))
+        INT_TIME = Val(Microsoft.VisualBasic.Right(Now.ToString, 2))
         RUN_TIME = 0
         For I = 0 To INT_TIME
             ' Rnd is always below 1, so AA is always 0. Only the draw matters: it moves the
@@ -138,32 +130,26 @@ Public Class Form1
 
     '効果音のチェック
     Private Sub SOUND_CHECK()
-        Dim CMP1 As Boolean
         Dim RET1 As Long
-        Dim BUF1 As String
-        Dim BUF2 As String
-        Dim BUF3 As Short
+        Dim SOUND_VAL As Short
 
-        CMP1 = True
-        If CheckBox1.Checked = CMP1 Then
-            BUF3 = CShort(1)
+        If CheckBox1.Checked = True Then
+            SOUND_VAL = 1
             Sound_ON = True
         Else
-            BUF3 = CShort(0)
+            SOUND_VAL = 0
             Sound_ON = False
         End If
-        BUF1 = "SOUND"
-        BUF2 = "ON"
 
         ' Stores 1 or 0, which the load step reads back with Val.
-        RET1 = WritePrivateProfileString(BUF1, BUF2, CStr(BUF3), INI_FILE)
+        RET1 = WritePrivateProfileString("SOUND", "ON", CStr(SOUND_VAL), INI_FILE)
 
     End Sub
 
     '隠しコマンドの判定
     Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' KKS counts unbroken Ctrl+Home presses. Any other key sets it back to 0.
-        If e.KeyCode.ToString = "Home" And e.Control Then
+        If e.KeyCode = Keys.Home And e.Control Then
             KKS = KKS + 1
         Else
             KKS = 0
