@@ -36,10 +36,8 @@ Public Class Form2
     ''' </summary>
     Private Sub SET_UP_GAME()
         Dim strREADLINE As String
-        Dim KUBUN_FLG As Boolean
         Dim FILE_NO As Integer
         Dim ak As Integer
-        KUBUN_FLG = True
         Full_Screen()
         Me.MaximumSize = Me.Size
         Me.MinimumSize = Me.Size
@@ -127,7 +125,7 @@ Public Class Form2
         For ak = 1 To 19
             Dim END_FLG As Integer
             END_FLG = 0
-            If ALL_KUBUN = KUBUN_FLG And ak = 3 Then
+            If ALL_KUBUN = True And ak = 3 Then
                 END_FLG = 1
             End If
             If END_FLG = 0 Then
@@ -153,7 +151,7 @@ Public Class Form2
         Label2.Visible = False
 
         Dim SSEC As Integer
-        Dim SC, SIC, RND_SD As Integer
+        Dim SIC, RND_SD As Integer
         ' Rnd without Randomize repeats the same sequence each run. Discarding 1 to 60 draws (the
         ' current second plus one) varies the start. This relies on the text of Now() ending in
         ' the seconds.
@@ -333,7 +331,7 @@ FIRST_RES:
             End If
             ' This is the number the reply will get. TatakiBan_RTN writes it into follow-ups from
             ' files 5 and 6.
-            K_NO = (Res_No) + 1
+            K_NO = Res_No + 1
             Res_Write(KOTEHAN, RES_STR, False)
             RichTextBox1.AppendText(Chr(13) + Chr(10))
 
@@ -599,12 +597,10 @@ FIRST_RES:
                 End If
             End If
         End If
-        Dim FILE_NAME As String
-        FILE_NAME = Module1.File_Name(FILE_NAME_NO)
         Dim LINE_NO As Long
         LINE_NO = Line_count(FILE_NAME_NO)
         FILE_NO = FreeFile()
-        FileOpen(FILE_NO, FILE_NAME, OpenMode.Input)
+        FileOpen(FILE_NO, File_Name(FILE_NAME_NO), OpenMode.Input)
         Dim LINE_DATA As String
         Dim ROOP_CONT As Long
         Dim ak As Long
@@ -1068,8 +1064,6 @@ KITA_CLEAR:
         RichTextBox1.SelectionFont = New Font("ＭＳ Ｐゴシック", 12, FontStyle.Regular)
         RichTextBox1.SelectionLength = 0
         flgHONBUN = True
-        Dim BRC As Integer
-        BRC = 3
         TEXTX = "　　　"
         Dim TMSTR, NXSTR As String
         TMSTR = ""
@@ -1087,7 +1081,6 @@ KITA_CLEAR:
                     TMSTR = Chr(13) & Chr(10)
                     TMSTR += "　　　"
                     JXX += 1
-                    BRC += 1
                 End If
             End If
             '--------------------------------------
@@ -1226,8 +1219,6 @@ KITA_CLEAR:
         RichTextBox2.SelectionFont = New Font("ＭＳ Ｐゴシック", 12, FontStyle.Regular)
         RichTextBox2.SelectionLength = 0
         flgHONBUN = True
-        Dim BRC As Integer
-        BRC = 3
         TEXTX = "　　　"
         Dim TMSTR, NXSTR As String
         TMSTR = ""
@@ -1243,7 +1234,6 @@ KITA_CLEAR:
                     TMSTR = Chr(13) & Chr(10)
                     TMSTR += "　　　"
                     JXX += 1
-                    BRC += 1
                 End If
             End If
             '--------------------------------------
@@ -1836,9 +1826,9 @@ LOG_END:
     End Function
 
     ''' <summary>
-    ''' Posts the newsCOUNT-bravonia "&lt;a href=" line of the news file, then advances the count.
-    ''' The title runs from after the first ":" to before the last "(", and the thread id is
-    ''' characters 10–19 of the line. If there are fewer entries, NEWS_STR stays empty.
+    ''' Posts the newsCOUNT-th "&lt;a href=" line of the news file, counted from 0, then advances
+    ''' the count. The title runs from after the first ":" to before the last "(", and the thread
+    ''' id is characters 10–19 of the line. If there are fewer entries, NEWS_STR stays empty.
     ''' </summary>
     Private Sub Read_News()
         NEWS_STR = ""
