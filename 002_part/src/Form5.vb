@@ -46,13 +46,13 @@ Private Sub Button1_Click(ByVal eventSender As System.Object, ByVal eventArgs As
     Dim OneYear As Long
     Dim NewDate As Date
 	Dim Yobi1 As String
-	Dim Yobi2 As String
+	Dim Tuki As String
     Dim Todoufuken As String
     Dim Seibetu As String
     Dim DATE2 As String
-	Dim Skip As Byte
+	Dim TukiNo As Byte
 
-    Dim DummVer As System.Version = New System.Version(System.Windows.Forms.Application.ProductVersion)
+    Dim ProductVer As System.Version = New System.Version(System.Windows.Forms.Application.ProductVersion)
 	
 	PlayMIDI("pon.wav")
     ' A year is taken as 365 days: 31,536,000 seconds times 10,000,000 ticks gives
@@ -63,32 +63,32 @@ Private Sub Button1_Click(ByVal eventSender As System.Object, ByVal eventArgs As
     NewDate = New Date(TheTime.Ticks + OneYear) '1年後の日付
 	
 	'"M"だけ取り出して変換し月を求める
-    Skip = Val(NewDate.ToString("M"))
-    Select Case Skip
+    TukiNo = Val(NewDate.ToString("M"))
+    Select Case TukiNo
         Case 1
-            Yobi2 = "Jan"
+            Tuki = "Jan"
         Case 2
-            Yobi2 = "Feb"
+            Tuki = "Feb"
         Case 3
-            Yobi2 = "Mar"
+            Tuki = "Mar"
         Case 4
-            Yobi2 = "Apr"
+            Tuki = "Apr"
         Case 5
-            Yobi2 = "May"
+            Tuki = "May"
         Case 6
-            Yobi2 = "Jun"
+            Tuki = "Jun"
         Case 7
-            Yobi2 = "Jul"
+            Tuki = "Jul"
         Case 8
-            Yobi2 = "Aug"
+            Tuki = "Aug"
         Case 9
-            Yobi2 = "Sep"
+            Tuki = "Sep"
         Case 10
-            Yobi2 = "Oct"
+            Tuki = "Oct"
         Case 11
-            Yobi2 = "Nov"
+            Tuki = "Nov"
         Case 12
-            Yobi2 = "Dec"
+            Tuki = "Dec"
     End Select
 	
     ' The cases turn Japanese day abbreviations into the English ones the cookie expiry format
@@ -112,7 +112,7 @@ Private Sub Button1_Click(ByVal eventSender As System.Object, ByVal eventArgs As
     End Select
 	
 	'Cookie形式でセット
-    DATE2 = Yobi1 & ", " & NewDate.ToString("dd") & "-" & Yobi2 & "-" & NewDate.ToString("yyyy HH':'mm':'ss 'GMT'")
+    DATE2 = Yobi1 & ", " & NewDate.ToString("dd") & "-" & Tuki & "-" & NewDate.ToString("yyyy HH':'mm':'ss 'GMT'")
 	
 	'スコアブロードを起動しデータを送信
     pr1 = New Process
@@ -132,7 +132,7 @@ Private Sub Button1_Click(ByVal eventSender As System.Object, ByVal eventArgs As
         KUBUN = 99
     End If
 
-    Dim version As String = DummVer.ToString
+    Dim version As String = ProductVer.ToString
     URL = "http://www.ranking.example/cgi-bin/jsbbs.cgi"
     ' Fields are positional and separated by &, in this order: name, score, category, prefecture,
     ' gender, comment, version.

@@ -6,10 +6,10 @@ Public Class Form6
 Private Sub Form6_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 	Dim NowVer As String 'バージョン情報用
     ' ProductVersion must parse as a System.Version, or this constructor throws.
-    Dim DummVer As System.Version = New System.Version(System.Windows.Forms.Application.ProductVersion)
+    Dim ProductVer As System.Version = New System.Version(System.Windows.Forms.Application.ProductVersion)
 	
 	'バージョン情報の表示
-    NowVer = DummVer.ToString
+    NowVer = ProductVer.ToString
     Label3.Text = "Version." & NowVer
 End Sub
 End Class
