@@ -91,14 +91,12 @@ Public Class Form1
         Dim INT_TIME As Integer
         Dim I As Integer
         Dim AA As Integer
-        Dim RUN_TIME As Integer
 
         TPART = 1
 
         ' Takes the last two characters of the current time string, the seconds in the usual
         ' format. At 12:34:56 this gives 56, so the loop below runs 57 times.
         INT_TIME = Val(Microsoft.VisualBasic.Right(Now.ToString, 2))
-        RUN_TIME = 0
         For I = 0 To INT_TIME
             ' Rnd is always below 1, so AA is always 0. Only the draw matters: it moves the
             ' generator on by a time-dependent number of steps.
